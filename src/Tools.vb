@@ -1,0 +1,35 @@
+Public Class Tools
+    Public Shared Function ExecuteQuery(sqlStatement As String, Optional ByVal commandTimeoutSeconds As Integer = 120) As System.Data.SqlClient.SqlDataReader
+        Dim cn As System.Data.SqlClient.SqlConnection = Nothing
+        Dim oReader As System.Data.SqlClient.SqlDataReader = Nothing
+        Dim cmd As System.Data.SqlClient.SqlCommand = Nothing
+        Try
+
+            cn = New System.Data.SqlClient.SqlConnection(Configuration.ConnectionString)
+            cn.Open()
+
+            cmd = New System.Data.SqlClient.SqlCommand(sqlStatement, cn)
+            cmd.CommandTimeout = commandTimeoutSeconds
+            ' The caller owns the returned reader and must close it; with CloseConnection that
+            ' also closes the connection, which otherwise stays open after a successful call.
+            oReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+
+            Return oReader
+        Catch ex As Exception
+            If cmd IsNot Nothing Then
+                cmd.Dispose()
+                cmd = Nothing
+            End If
+            If oReader IsNot Nothing AndAlso Not oReader.IsClosed Then oReader.Close()
+            If cn IsNot Nothing Then
+                cn.Close()
+                cn.Dispose()
+                cn = Nothing
+            End If
+            ' A bare Throw passes on the original exception with its stack trace.
+            Throw
+        End Try
+
+    End Function
+
+End Class
