@@ -1,5 +1,5 @@
 Public Class Tools
-    Public Shared Function ExecuteQuery(sqlStatement As String, Optional ByVal commandTimeoutSeconds As Integer = 120) As System.Data.SqlClient.SqlDataReader
+    Public Shared Function ExecuteQuery(sqlStatement As String, Optional ByVal commandTimeoutSeconds As Integer = 120, Optional ByVal parameters As Hashtable = Nothing) As System.Data.SqlClient.SqlDataReader
         Dim cn As System.Data.SqlClient.SqlConnection = Nothing
         Dim oReader As System.Data.SqlClient.SqlDataReader = Nothing
         Dim cmd As System.Data.SqlClient.SqlCommand = Nothing
@@ -10,6 +10,12 @@ Public Class Tools
 
             cmd = New System.Data.SqlClient.SqlCommand(sqlStatement, cn)
             cmd.CommandTimeout = commandTimeoutSeconds
+            ' Parameters by name; Nothing is sent as NULL.
+            If parameters IsNot Nothing Then
+                For Each name As String In parameters.Keys
+                    cmd.Parameters.AddWithValue(name, If(parameters(name), DBNull.Value))
+                Next
+            End If
             ' The caller owns the returned reader and must close it; with CloseConnection that
             ' also closes the connection, which otherwise stays open after a successful call.
             oReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
@@ -30,6 +36,21 @@ Public Class Tools
             Throw
         End Try
 
+    End Function
+
+    ''' <summary>Reads every row of the reader into a Hashtable keyed by column name, then closes the reader.</summary>
+    Public Shared Function ReadRows(ByVal reader As System.Data.SqlClient.SqlDataReader) As Hashtable()
+        Dim rows As New List(Of Hashtable)
+        Using reader
+            While reader.Read()
+                Dim row As New Hashtable
+                For column As Integer = 0 To reader.FieldCount - 1
+                    row(reader.GetName(column)) = reader.GetValue(column)
+                Next
+                rows.Add(row)
+            End While
+        End Using
+        Return rows.ToArray()
     End Function
 
 End Class
