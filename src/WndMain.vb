@@ -13,7 +13,7 @@ Public Class WndMain
         'se valida ue que se haya ingreso adecuadamente la key necesaria para poder sacar la informacion
         Dim Solicitudes() As Hashtable
         Dim oServices As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBin As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBin As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim key As String = keyWeb.Text
         If keyWeb.Text = "Error" Then
             key = ""
@@ -83,7 +83,7 @@ Public Class WndMain
     Private Sub btnEliminar_Click(sender As Object, e As EventArgs) Handles btnEliminar.Click
         Dim Solicitudes() As Hashtable
         Dim oServices As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBin As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBin As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
 
         Dim currentRow As Integer = BrwSolicitud.CurrentRow.Index
         Dim nomSolicitante As String = _
@@ -202,7 +202,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonal(PersonalId, WebKey)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -214,7 +214,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonalStudies(PersonalId)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -226,7 +226,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonallanguajes(PersonalId)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -238,7 +238,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonalKnowledge(PersonalId)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -250,7 +250,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonalExperience(PersonalId)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -262,7 +262,7 @@ Public Class WndMain
 
         Dim SolicitudesR() As Hashtable
         Dim oServicesR As New mx.velvalor.bolsa.EmployeeBankWS
-        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
+        Dim xBinR As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter() With {.Binder = New HashtableBinder}
         Dim msReport As New IO.MemoryStream(Convert.FromBase64String(oServicesR.GetRecordsPersonalTrajectory(PersonalId)))
         SolicitudesR = xBinR.Deserialize(msReport)
 
@@ -287,7 +287,7 @@ Public Class WndMain
 
                 For Each fila In hTable
                     For Each key In fila.Keys
-                        newDT.Columns.Add(key, key.GetType)
+                        newDT.Columns.Add(key, If(fila(key) Is Nothing OrElse IsDBNull(fila(key)), GetType(Object), fila(key).GetType))
                     Next
                     Exit For
                 Next
@@ -295,7 +295,7 @@ Public Class WndMain
                 For Each fila In hTable
                     newDR = newDT.NewRow
                     For Each key In fila.Keys
-                        newDR(key) = fila(key)
+                        newDR(key) = If(fila(key), DBNull.Value)
                     Next
                     newDT.Rows.Add(newDR)
                 Next
@@ -316,7 +316,7 @@ Public Class WndMain
 
         Dim ctaRegistrosWEB As Integer = 0
         Dim ctaRegistros As Integer = 0
-        Dim prueba As Integer = 0
+        Dim prueba As Integer = -1
         Dim Solicitudes() As Hashtable
         Dim SolicitudesR() As Hashtable
         Dim respVelvalorBolsa() As Hashtable
@@ -338,8 +338,8 @@ Public Class WndMain
             respVelvalorBolsa = Data.SolicitudVelvalorBolsa.AddrhpersonalWEB(Solicitudes(ctaRegistros)("name"), _
                                         Solicitudes(ctaRegistros)("secondLastName"), _
                                         Solicitudes(ctaRegistros)("secondLastName2"), _
-                                        Solicitudes(ctaRegistros)("sexName").ToString.Substring(0, 1), _
-                                        Solicitudes(ctaRegistros)("maritalStatusName").ToString.Substring(0, 1), _
+                                        Strings.Left(Solicitudes(ctaRegistros)("sexName").ToString, 1), _
+                                        Strings.Left(Solicitudes(ctaRegistros)("maritalStatusName").ToString, 1), _
                                         Solicitudes(ctaRegistros)("address"), _
                                         Solicitudes(ctaRegistros)("neighbourhood"), _
                                         Solicitudes(ctaRegistros)("cityName"), _

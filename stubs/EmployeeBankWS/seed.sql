@@ -1,6 +1,6 @@
 -- Seed of the job-bank stand-in. Three applications under company 6's key (QRX-0006-BOLSA, as in
 -- stubs/SqlServer/seed.sql): a new person, one in company 6's payroll (same RFC) and one in its HR
--- personnel (same CURP); one application under another key.
+-- personnel (same CURP), one with no sex or marital status given; one application under another key.
 CREATE TABLE personal (
     personalId INTEGER PRIMARY KEY, name TEXT, secondLastName TEXT, secondLastName2 TEXT, dateBirth DATETIME,
     rfc TEXT, curp TEXT, affiliation TEXT, email TEXT, telephone TEXT, maritalStatusName TEXT, sexName TEXT,
@@ -28,13 +28,16 @@ INSERT INTO personal VALUES
  (103, 'ANA', 'TORRES', 'VEGA', '1990-07-21 00:00:00', 'TOVA900721XX0', 'TOVA900721MJCRGN04', '04169012345', 'ana.torres@correo.mx',
   '3331234567', 'CASADO', 'FEMENINO', 'AV. JUAREZ 200', 'CENTRO', 'GUADALAJARA', '44100', 'MEXICANA', 14, 'CATOLICA', '', '', ''),
  (104, 'JORGE', 'CASTRO', 'DIAZ', '1988-11-30 00:00:00', 'CADJ881130K77', 'CADJ881130HNLSZR02', '43148812345', 'jorge.castro@correo.mx',
-  '8181112233', 'SOLTERO', 'MASCULINO', 'CALLE MORELOS 9', 'OBISPADO', 'MONTERREY', '64060', 'MEXICANA', 19, 'NINGUNA', 'C-331122', '', '');
+  '8181112233', 'SOLTERO', 'MASCULINO', 'CALLE MORELOS 9', 'OBISPADO', 'MONTERREY', '64060', 'MEXICANA', 19, 'NINGUNA', 'C-331122', '', ''),
+ (105, 'ROSA', 'PEREZ', 'GIL', '1997-05-09 00:00:00', 'PEGR970509TL3', 'PEGR970509MJCRLS05', '04189712345', 'rosa.perez@correo.mx',
+  '3334445566', NULL, '', 'CALLE ALLENDE 7', 'CENTRO', 'TLAQUEPAQUE', '45500', 'MEXICANA', 14, '', '', '', '');
 
 INSERT INTO applications VALUES
  (1001, 101, 'QRX-0006-BOLSA', 'AUXILIAR CONTABLE', '2027-01-04 00:00:00', 14500),
  (1002, 102, 'QRX-0006-BOLSA', 'SUPERVISOR DE ALMACEN', '2027-01-11 00:00:00', 18000),
  (1003, 103, 'QRX-0006-BOLSA', 'RECEPCIONISTA', '2027-01-04 00:00:00', 11000),
- (1004, 104, 'QRX-0008-BOLSA', 'CHOFER', '2027-02-01 00:00:00', 12500);
+ (1004, 104, 'QRX-0008-BOLSA', 'CHOFER', '2027-02-01 00:00:00', 12500),
+ (1005, 105, 'QRX-0006-BOLSA', 'CAJERA', '2027-01-18 00:00:00', 9800);
 
 INSERT INTO studies VALUES
  (1, 101, 'UNIVERSIDAD DE GUADALAJARA', 'CONTADURIA PUBLICA', 'LICENCIATURA', 'TITULO', 2012, 2016, 'GUADALAJARA', 'ESCOLARIZADA'),

@@ -30,7 +30,7 @@ Public Class ConfigurationTests
         Dim table As DataTable = data.Tables("Employees")
         Assert.Equal(2, table.Rows.Count)
         Assert.Equal("MARIO", table.Rows(1)("name"))
-        Assert.Equal("102", table.Rows(1)("personalId"))
+        Assert.Equal(102L, table.Rows(1)("personalId"))
         Assert.Null(Solicitudes.WndMain.HashTableToDataSet(New Hashtable() {}, "Employees"))
     End Sub
 

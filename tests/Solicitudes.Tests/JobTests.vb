@@ -27,8 +27,8 @@ Public Class JobTests
     Public Sub Extract_ListsTheKeysApplications_OrSaysThereAreNone()
         Dim messages As List(Of String) = StandIns.Click(window, "btnExtaerSolicitudes")
         Dim grid As DataGridView = StandIns.Find(Of DataGridView)(window, "BrwSolicitud")
-        Assert.Equal({"LAURA", "MARIO", "ANA"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
-        Assert.Equal({"AUXILIAR CONTABLE", "SUPERVISOR DE ALMACEN", "RECEPCIONISTA"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(12).Value)))
+        Assert.Equal({"LAURA", "MARIO", "ANA", "ROSA"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(2).Value)))
+        Assert.Equal({"AUXILIAR CONTABLE", "SUPERVISOR DE ALMACEN", "RECEPCIONISTA", "CAJERA"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(12).Value)))
         Assert.Equal({"Se termino de cargar la informacién de la VELVALOR-WEB"}, messages)
 
         Dim noKey As Solicitudes.WndMain = StandIns.OpenMainWindow("99")
@@ -75,6 +75,12 @@ Public Class JobTests
         StandIns.SelectRow(window, 2)
         Assert.Equal({"El aspirante ya esta registrado en RECURSOS HUMANOS"}, StandIns.Click(window, "btnImportar"))
         Assert.Equal(afterImport, tables.Select(AddressOf StandIns.CountRows))
+
+        ' ROSA gave no sex (empty) nor marital status (NULL): she is imported with both empty.
+        StandIns.SelectRow(window, 3)
+        Assert.Equal({"La solicitud fue importada con exito"}, StandIns.Click(window, "btnImportar"))
+        person = Solicitudes.Tools.ReadRows(Solicitudes.Tools.ExecuteQuery("SELECT sexo, edocivil FROM rhpersonal WHERE curp = 'PEGR970509MJCRLS05'"))(0)
+        Assert.Equal({"", ""}, {person("sexo"), person("edocivil")})
     End Sub
 
     <Fact>
