@@ -1,4 +1,4 @@
--- Seed of the job-bank stand-in. Three applications under company 6's key (QRX-0006-BOLSA, as in
+-- Seed of the job-bank stand-in. Four applications under company 6's key (QRX-0006-BOLSA, as in
 -- stubs/SqlServer/seed.sql): a new person, one in company 6's payroll (same RFC) and one in its HR
 -- personnel (same CURP), one with no sex or marital status given; one application under another key.
 CREATE TABLE personal (
