@@ -25,7 +25,6 @@ Public Class WndMain
         Dim msData As New IO.MemoryStream(Convert.FromBase64String(oServices.GetRecordsPersonal(0, key)))
         Solicitudes = xBin.Deserialize(msData)
 
-        Dim ctaRegistro As Integer = 0
         BrwSolicitud.Rows.Clear()
 
         'Deshbilitamos el boton de consultar
@@ -36,8 +35,6 @@ Public Class WndMain
 
 
         For cc = 0 To Solicitudes.Count - 1
-            ctaRegistro = cc
-
             If cc = 0 Then
                 'Como ya tiene informacion que mostrar, habilitamos el boton de consultar
                 btnConsultarSolicitud.Enabled = True
@@ -45,19 +42,19 @@ Public Class WndMain
                 btnEliminar.Enabled = True
             End If
 
-            BrwSolicitud.Rows.Add(Solicitudes(ctaRegistro)("userPersonalId"),
-                                  Solicitudes(ctaRegistro)("personalId"),
-                                  Solicitudes(ctaRegistro)("name"),
-                                  Solicitudes(ctaRegistro)("secondLastName"),
-                                  Solicitudes(ctaRegistro)("secondLastName2"),
-                                  Solicitudes(ctaRegistro)("dateBirth"),
-                                  Solicitudes(ctaRegistro)("rfc"),
-                                  Solicitudes(ctaRegistro)("curp"),
-                                  Solicitudes(ctaRegistro)("affiliation"),
-                                  Solicitudes(ctaRegistro)("email"),
-                                  Solicitudes(ctaRegistro)("telephone"),
-                                  Solicitudes(ctaRegistro)("maritalStatusName"),
-                                  Solicitudes(ctaRegistro)("JobTitle")
+            BrwSolicitud.Rows.Add(Solicitudes(cc)("userPersonalId"),
+                                  Solicitudes(cc)("personalId"),
+                                  Solicitudes(cc)("name"),
+                                  Solicitudes(cc)("secondLastName"),
+                                  Solicitudes(cc)("secondLastName2"),
+                                  Solicitudes(cc)("dateBirth"),
+                                  Solicitudes(cc)("rfc"),
+                                  Solicitudes(cc)("curp"),
+                                  Solicitudes(cc)("affiliation"),
+                                  Solicitudes(cc)("email"),
+                                  Solicitudes(cc)("telephone"),
+                                  Solicitudes(cc)("maritalStatusName"),
+                                  Solicitudes(cc)("JobTitle")
                 )
 
         Next
@@ -92,7 +89,7 @@ Public Class WndMain
                 BrwSolicitud.Item(4, currentRow).Value.ToString()
 
         Dim result As String
-        result = oServices.DeleteRecordPersonal(BrwSolicitud.Item(0, currentRow).Value())
+        result = oServices.DeleteRecordPersonal(BrwSolicitud.Item(0, currentRow).Value)
 
         Dim msData As New IO.MemoryStream(Convert.FromBase64String(result))
         Solicitudes = xBin.Deserialize(msData)
@@ -128,7 +125,6 @@ Public Class WndMain
     End Sub
 
     Private Sub btnConsultarSolicitud_Click(sender As Object, e As EventArgs) Handles btnConsultarSolicitud.Click
-        Dim xmlFileNameEmp As String = "C:\Solicitudes\Solicitudes\bin\Release\ReportesFr\Ejemplo.frx"
 
 
         Dim FDataSetEmp As DataSet = Nothing 'Para leer data set de Empleados 
@@ -329,7 +325,7 @@ Public Class WndMain
 
 
         Dim currentRow As Integer = BrwSolicitud.CurrentRow.Index
-        Solicitudes = Me.GetDataReport(BrwSolicitud.Item(1, currentRow).Value, keyPublication)
+        Solicitudes = GetDataReport(BrwSolicitud.Item(1, currentRow).Value, keyPublication)
 
 
         For ctaRegistrosWEB = Solicitudes.Count To 1 Step -1
@@ -493,7 +489,7 @@ Public Class WndMain
         _Company = 6
 
         If My.Application.CommandLineArgs.Count > 0 Then
-            id = Convert.ToInt32(My.Application.CommandLineArgs.First.ToString)
+            id = Convert.ToInt32(My.Application.CommandLineArgs.First)
             _Company = id
         End If
 
@@ -503,12 +499,11 @@ Public Class WndMain
 
             Dim dr As Hashtable = ResKey(0)
 
-            keyWeb.Text() = Convert.ToString(dr("keyPublication"))
+            keyWeb.Text = Convert.ToString(dr("keyPublication"))
 
-            dr = Nothing
         Else
 
-            keyWeb.Text() = "Error"
+            keyWeb.Text = "Error"
 
         End If
 
