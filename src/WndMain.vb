@@ -312,7 +312,7 @@ Public Class WndMain
 
         Dim ctaRegistrosWEB As Integer = 0
         Dim ctaRegistros As Integer = 0
-        Dim prueba As Integer = -1
+        Dim importStatus As Integer = -1
         Dim Solicitudes() As Hashtable
         Dim SolicitudesR() As Hashtable
         Dim respVelvalorBolsa() As Hashtable
@@ -351,7 +351,7 @@ Public Class WndMain
                                         _Company _
                                 )
 
-            prueba = respVelvalorBolsa(0)("status")
+            importStatus = respVelvalorBolsa(0)("status")
 
             If respVelvalorBolsa(0)("status") = 0 Then
 
@@ -476,7 +476,7 @@ Public Class WndMain
 
         Next
 
-        If prueba = 0 Then
+        If importStatus = 0 Then
             MsgBox("La solicitud fue importada con exito")
         End If
 
